@@ -1,4 +1,4 @@
-Imports VellaZa.Suite.Controls
+Imports BiQubic.Suite.Controls
 
 Namespace Common
 ''' <summary>

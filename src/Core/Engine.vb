@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Threading
-Imports VellaZa.Suite.Controls
+Imports BiQubic.Suite.Controls
 Imports Fragger.Common
 Imports Fragger.Enumerations
 Imports Fragger.Utility
@@ -139,7 +139,7 @@ Public Class Engine
             Next filename
         End If
 
-        VellaZa.Suite.FileSystem.Path.Delete(path)
+        BiQubic.Suite.FileSystem.Path.Delete(path)
     End Sub
     Public Shared Function Initialise() As Boolean
         Dim path As String = System.IO.Path.Combine(Settings.Main.User.FragmentationDrive, "!FRAGGER")
