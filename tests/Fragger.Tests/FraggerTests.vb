@@ -105,12 +105,11 @@ Public Class FraggerTests
         Settings.Main.User.FragmentationDrive = folder
         Common.Forms.Clean = New Fragger.Forms.Clean()
 
-        For Each share As Object() In {New Object() {CleanPartialType.Quarter, 4},
-                                        New Object() {CleanPartialType.Third, 3},
-                                        New Object() {CleanPartialType.Half, 2}}
+        For Each share As KeyValuePair(Of CleanPartialType, Integer) In New Dictionary(Of CleanPartialType, Integer) From {
+                {CleanPartialType.Quarter, 4}, {CleanPartialType.Third, 3}, {CleanPartialType.Half, 2}}
             MakeFiles(101)
-            Engine.Clean(CleanType.PartialClean, CType(share(0), CleanPartialType))
-            Assert.Equal(101 - 100 \ CInt(share(1)), Directory.GetFiles(fraggerFolder).Length)
+            Engine.Clean(CleanType.PartialClean, share.Key)
+            Assert.Equal(101 - 100 \ share.Value, Directory.GetFiles(fraggerFolder).Length)
             Directory.Delete(fraggerFolder, True)
         Next
 
