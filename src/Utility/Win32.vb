@@ -38,16 +38,19 @@ Namespace Utility
                                                 mode As FileMode,
                                                 share As FileShare) As FileStream
 
-            If mode = IO.FileMode.Append Then
+            Dim append As Boolean = (mode = IO.FileMode.Append)
+            If append Then
                 mode = IO.FileMode.OpenOrCreate
             End If
 
-            ' The creation disposition is always CREATE_ALWAYS, whatever mode was passed in. An
-            ' existing writable file at the path is overwritten and cut to zero length, and a
-            ' read-only one makes the call fail. FileShare values None, Read, Write, ReadWrite and
-            ' Delete carry the same numbers as the FILE_SHARE flags (0, 1, 2, 3, 4), so the cast
-            ' passes them through unchanged. A null security pointer gives a handle that child
-            ' processes cannot inherit, with the default security descriptor.
+            ' FileMode values CreateNew, Create, Open, OpenOrCreate and Truncate carry the same
+            ' numbers as the creation dispositions CREATE_NEW, CREATE_ALWAYS, OPEN_EXISTING,
+            ' OPEN_ALWAYS and TRUNCATE_EXISTING (1 to 5), so the cast keeps the requested mode and
+            ' only Create and Truncate cut an existing file to zero length. FileShare values None,
+            ' Read, Write, ReadWrite and Delete carry the same numbers as the FILE_SHARE flags
+            ' (0, 1, 2, 3, 4), so the cast passes them through unchanged. A null security pointer
+            ' gives a handle that child processes cannot inherit, with the default security
+            ' descriptor.
             ' FILE_ATTRIBUTE_NORMAL is passed by itself because it is only valid when used alone.
             ' The declaration uses CharSet.Auto, so the wide CreateFileW entry point is bound and
             ' the path is marshalled as Unicode.
@@ -56,7 +59,7 @@ Namespace Utility
                            CType(access, EFileAccess),
                            CType(share, EFileShare),
                            IntPtr.Zero,
-                           ECreationDisposition.CREATE_ALWAYS,
+                           CType(mode, ECreationDisposition),
                            EFileAttributes.FILE_ATTRIBUTE_NORMAL,
                            IntPtr.Zero)
 
@@ -81,6 +84,9 @@ Namespace Utility
             ' handle opened without FILE_FLAG_OVERLAPPED.
             Dim fs As FileStream =
                 New FileStream(sfh, access)
+
+            ' Append writes after the existing data, as FileMode.Append does.
+            If append Then fs.Seek(0, SeekOrigin.End)
 
             ' The caller owns the returned stream and must dispose it to release the file and its
             ' sharing lock.
