@@ -68,7 +68,7 @@ Public Class Engine
     ''' <param name="cleanType">Type of the clean.</param>
     Public Shared Sub Clean(ByVal cleanType As CleanType, Optional ByVal numberOfPartialFilesToClean As CleanPartialType = CleanPartialType.Quarter)
         Dim path As String = System.IO.Path.Combine(Settings.Main.User.FragmentationDrive, "!FRAGGER")
-        Dim files() As String = Directory.GetFiles(path)
+        Dim files() As String = If(Directory.Exists(path), Directory.GetFiles(path), New String() {})
         Dim rnd As New Random()
         Dim filename As String = ""
         Dim currentAttempt As Integer = 0
@@ -110,7 +110,7 @@ Public Class Engine
             While cleaned < max
                 ' Picks may repeat, so already deleted names fail File.Exists and only add to the
                 ' attempt count.
-                filename = files(rnd.Next(0, files.Length - 1))
+                filename = files(rnd.Next(0, files.Length))
                 If File.Exists(filename) Then
                     Try
                         File.Delete(filename)
@@ -207,17 +207,17 @@ Public Class Engine
 
             Try
                 ' Append mode: a name drawn again grows the existing file instead of replacing it.
-                Dim sw As New StreamWriter(pars.LookupTable(currentFilenumber), True)
-                sw.WriteLine(sb.ToString())
-                sw.Close()
+                Using sw As New StreamWriter(pars.LookupTable(currentFilenumber), True)
+                    sw.WriteLine(sb.ToString())
+                End Using
 
-                RuntimeData.FilesCreated += 1
+                Interlocked.Increment(RuntimeData.FilesCreated)
             Catch ex As IOException
             Catch ex As Exception
             End Try
 
             ' Added even when the write failed, so DataWritten can exceed what reached the disk.
-            RuntimeData.DataWritten += limit
+            Interlocked.Add(RuntimeData.DataWritten, limit)
             amountCreated += 1
 
             ' After the last table entry a fresh random table replaces it and numbering restarts.
@@ -276,10 +276,12 @@ Public Class Engine
                 End If
             End If
 
-            For i As Integer = 1 To TotalFilenamesPerLUT
-                ' Uses Engine's shared Rnd, not the thread's own generator.
-                LookupTable.Add(System.IO.Path.Combine(path, Rnd.Next(Me.StartFileNumber, increment) & ".txt"))
-            Next
+            SyncLock Rnd
+                For i As Integer = 1 To TotalFilenamesPerLUT
+                    ' Uses Engine's shared Rnd, not the thread's own generator.
+                    LookupTable.Add(System.IO.Path.Combine(path, Rnd.Next(Me.StartFileNumber, increment) & ".txt"))
+                Next
+            End SyncLock
         End Sub
     End Class
 #End Region

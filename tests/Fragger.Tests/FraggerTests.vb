@@ -116,6 +116,20 @@ Public Class FraggerTests
         MakeFiles(101)
         Engine.Clean(CleanType.FullClean)
         Assert.False(Directory.Exists(fraggerFolder))
+
+        ' With no folder at all, the clean says there are no files instead of failing.
+        Dim shown As String = Nothing
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                        shown = box.Text
+                                        box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Engine.Clean(CleanType.FullClean)
+        closer.Dispose()
+        Assert.Equal("Clean", shown)
     End Sub
 
     <Fact>
