@@ -166,7 +166,6 @@ Public Class Engine
         Dim rnd As New Random(System.Threading.Thread.CurrentThread.GetHashCode())
         Dim sb As New StringBuilder()
         Dim currentFilenumber As Integer
-        Dim amountCreated As Integer = 0
         Dim limit As Integer = 4
         Dim lower, upper As Integer
 
@@ -218,7 +217,6 @@ Public Class Engine
 
             ' Added even when the write failed, so DataWritten can exceed what reached the disk.
             Interlocked.Add(RuntimeData.DataWritten, limit)
-            amountCreated += 1
 
             ' After the last table entry a fresh random table replaces it and numbering restarts.
             If currentFilenumber >= pars.LookupTable.Count - 1 Then
@@ -255,7 +253,7 @@ Public Class Engine
 
         Friend Sub GenerateNewLookupTable()
             Dim path As String = System.IO.Path.Combine(Settings.Main.User.FragmentationDrive, "!FRAGGER")
-            Dim increment As Integer = 500
+            Dim upperFileNumber As Integer = 500
 
             If Me.LookupTable Is Nothing Then
                 Me.LookupTable = New List(Of String)(TotalFilenamesPerLUT)
@@ -263,23 +261,23 @@ Public Class Engine
                 Me.LookupTable.Clear()
             End If
 
-            ' Choose a file generation increment depending on the type of data being written
+            ' Choose the upper file number depending on the type of data being written
             If Settings.Main.User.DataType = DataType.AsciiFileCountBias Then
                 ' Spreads names across nearly the whole Integer range, so almost every write makes
                 ' a new file.
-                increment = 2147483642
+                upperFileNumber = 2147483642
             Else
                 If Me.StartFileNumber > 0 Then
                     ' Names are drawn from StartFileNumber up to twice it; with start 0 the range
                     ' stays 0 to 499.
-                    increment = (Me.StartFileNumber + Me.StartFileNumber)
+                    upperFileNumber = (Me.StartFileNumber + Me.StartFileNumber)
                 End If
             End If
 
             SyncLock Rnd
                 For i As Integer = 1 To TotalFilenamesPerLUT
                     ' Uses Engine's shared Rnd, not the thread's own generator.
-                    LookupTable.Add(System.IO.Path.Combine(path, Rnd.Next(Me.StartFileNumber, increment) & ".txt"))
+                    LookupTable.Add(System.IO.Path.Combine(path, Rnd.Next(Me.StartFileNumber, upperFileNumber) & ".txt"))
                 Next
             End SyncLock
         End Sub
