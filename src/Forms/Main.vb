@@ -34,7 +34,7 @@ Public Class Main
         Me.cboFileDataType.Items.Add("ASCII - Ultra Compressible [fastest]")
         Me.cboFileDataType.Items.Add("ASCII - Create many small files")
         '
-        Me.cboFileDataType.SelectedIndex = 4    ' default = 4
+        Me.cboFileDataType.SelectedIndex = Fragger.Enumerations.DataType.AsciiUltraCompressible    ' default
 
         ' Load our fragger settings
         Settings.Load()
@@ -282,7 +282,7 @@ Public Class Main
         End If 'TempLong > 1024
 
         ' Now show the statistics to the user
-        Me.labFilesCreated.Text = CStr(RuntimeData.FilesCreated.ToString("N0"))
+        Me.labFilesCreated.Text = RuntimeData.FilesCreated.ToString("N0")
         Me.labDataWritten.Text = TempLong.ToString("N0") & " " & tempStr
 
     End Sub
