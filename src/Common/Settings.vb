@@ -51,7 +51,7 @@ Public Class Settings
         writer.Formatting = Formatting.Indented
         writer.Indentation = 1
         ' One tab per nesting level.
-        writer.IndentChar = Convert.ToChar(9) ' tab character
+        writer.IndentChar = ControlChars.Tab
 
         Try
             xs.Serialize(writer, Settings.Main)
